@@ -196,6 +196,7 @@ Public Class Form1
                 Dim dlr As DialogResult = .ShowDialog
                 If dlr = DialogResult.OK Then
                     paramData = .workParam
+                    Timer1.Interval = paramData.Interval
                     If paramData.WriteParameter = False Then
                         MsgText.Text = paramData.errMessage
                     Else
@@ -377,6 +378,7 @@ Public Class Form1
             ToolStripButtonScaleNo.Text = .ScaleNo
             RcvBlankCnt = 0
             DispComSetting()
+            Timer1.Interval = .Interval
             Timer1.Start()
             DisableFunction()
             fAlreadyInit = True
