@@ -139,7 +139,6 @@ Partial Class Dialog3
         Me.テンプレートToolStripMenuItem.Name = "テンプレートToolStripMenuItem"
         Me.テンプレートToolStripMenuItem.Size = New System.Drawing.Size(71, 20)
         Me.テンプレートToolStripMenuItem.Text = "テンプレート"
-        Me.テンプレートToolStripMenuItem.Visible = False
         '
         '基本構成ToolStripMenuItem
         '

@@ -412,21 +412,27 @@ Public Class Dialog3
 
     ''基本構成
     Private Sub 基本構成ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 基本構成ToolStripMenuItem.Click
+        SetTemplate(New Integer() {0, 1, 2, 9, 10, 11, 13, 12})
     End Sub
     ''チェッカ
     Private Sub チェッカToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チェッカToolStripMenuItem.Click
+        SetTemplate(New Integer() {0, 1, 2, 9, 17, 18, 21})
     End Sub
     ''定量
     Private Sub 定量ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 定量ToolStripMenuItem.Click
+        SetTemplate(New Integer() {0, 1, 2, 9, 19, 20, 21})
     End Sub
     ''計数
     Private Sub 計数ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 計数ToolStripMenuItem.Click
+        SetTemplate(New Integer() {0, 1, 2, 9, 22, 25, 26, 23, 24})
     End Sub
     ''DP5602
     Private Sub DP5602ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DP5602ToolStripMenuItem.Click
+        SetTemplate(New Integer() {3, 4, 5, 9, 10, 11})
     End Sub
     ''DP5604
     Private Sub DP5604ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DP5604ToolStripMenuItem.Click
+        SetTemplate(New Integer() {3, 4, 5, 9, 10, 11, 13, 12})
     End Sub
 
     ''' <summary>
@@ -454,6 +460,8 @@ Public Class Dialog3
             Me.DataGridViewMst.Rows(i).Cells.Item("num").Value = num
         Next
 
+        '項目リスト再表示
+        ResetDataGridViewOri()
         Me.TextBoxMsg.Text = "" '選択中メッセージクリア
     End Sub
 

@@ -540,6 +540,7 @@ Public Class Form1
                         fRcvAnalyze(RcvSerialNo) = False
                     End If
                     strDispText = visibleCtrl(strRcvAnalyze(RcvSerialNo))
+                    DispRcvStr(strDispText)
                     strRcv = ""
                     If RcvSerialNo = 0 Then
                         RcvBlankCnt = 0
@@ -582,6 +583,9 @@ Public Class Form1
 
     Private Sub RcvAnalyze(ByVal strArg As String)
         Dim lp As Integer
+        ' Items are searched in the data before ETX only, so the BCC byte and CR do not end up in
+        ' the last item.
+        strArg = Split(strArg, ETX)(0)
         RcvDataOne.RcvTime = DateTime.Now
         RcvDataOne.RcvSid = RcvSid
         RcvDataOne.RcvUnit = UnitGetStr(strArg)

@@ -2063,6 +2063,8 @@ Public Class paramClass
                 ArrayRemove(aryItemHeader, i)
                 ArrayRemove(aryItemName, i)
                 ArrayRemove(aryItemOut, i)
+                ArrayRemove(aryItemNum, i)
+                ArrayRemove(aryItemSet, i)
                 i -= 1
             End If
         Next

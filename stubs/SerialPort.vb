@@ -73,6 +73,11 @@ Namespace Global.System.IO.Ports
             End If
         End Sub
 
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            Close()
+            MyBase.Dispose(disposing)
+        End Sub
+
         Public ReadOnly Property BytesToRead() As Integer
             Get
                 SyncLock received

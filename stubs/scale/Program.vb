@@ -7,8 +7,8 @@
 ' one weighing at a time.
 Imports System.IO
 
-Module Program
-    Function Frame(ByVal serialNo As String, ByVal sid As String, ByVal text As String) As Byte()
+Public Module Program
+    Public Function Frame(ByVal serialNo As String, ByVal sid As String, ByVal text As String) As Byte()
         Dim body As Byte() = System.Text.Encoding.ASCII.GetBytes(serialNo & "0" & sid & Chr(2) & text & Chr(3))
         Dim bcc As Byte = 0
         For Each b As Byte In body
