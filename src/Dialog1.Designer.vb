@@ -130,18 +130,18 @@ Partial Class Dialog1
         '
         'RadioButton7bit
         '
-        Me.RadioButton7bit.AutoSize = True
         Me.RadioButton7bit.Location = New System.Drawing.Point(10, 18)
         Me.RadioButton7bit.Name = "RadioButton7bit"
+        Me.RadioButton7bit.Size = New System.Drawing.Size(64, 16)
         Me.RadioButton7bit.TabIndex = 5
         Me.RadioButton7bit.Text = "7bit"
         Me.RadioButton7bit.UseVisualStyleBackColor = True
         '
         'RadioButton8bit
         '
-        Me.RadioButton8bit.AutoSize = True
         Me.RadioButton8bit.Location = New System.Drawing.Point(80, 18)
         Me.RadioButton8bit.Name = "RadioButton8bit"
+        Me.RadioButton8bit.Size = New System.Drawing.Size(64, 16)
         Me.RadioButton8bit.TabIndex = 6
         Me.RadioButton8bit.Text = "8bit"
         Me.RadioButton8bit.UseVisualStyleBackColor = True
@@ -158,18 +158,18 @@ Partial Class Dialog1
         '
         'RadioButton1bit
         '
-        Me.RadioButton1bit.AutoSize = True
         Me.RadioButton1bit.Location = New System.Drawing.Point(10, 18)
         Me.RadioButton1bit.Name = "RadioButton1bit"
+        Me.RadioButton1bit.Size = New System.Drawing.Size(64, 16)
         Me.RadioButton1bit.TabIndex = 8
         Me.RadioButton1bit.Text = "1bit"
         Me.RadioButton1bit.UseVisualStyleBackColor = True
         '
         'RadioButton2bit
         '
-        Me.RadioButton2bit.AutoSize = True
         Me.RadioButton2bit.Location = New System.Drawing.Point(80, 18)
         Me.RadioButton2bit.Name = "RadioButton2bit"
+        Me.RadioButton2bit.Size = New System.Drawing.Size(64, 16)
         Me.RadioButton2bit.TabIndex = 9
         Me.RadioButton2bit.Text = "2bit"
         Me.RadioButton2bit.UseVisualStyleBackColor = True
@@ -187,27 +187,27 @@ Partial Class Dialog1
         '
         'RadioButtonNone
         '
-        Me.RadioButtonNone.AutoSize = True
         Me.RadioButtonNone.Location = New System.Drawing.Point(10, 18)
         Me.RadioButtonNone.Name = "RadioButtonNone"
+        Me.RadioButtonNone.Size = New System.Drawing.Size(64, 16)
         Me.RadioButtonNone.TabIndex = 11
         Me.RadioButtonNone.Text = "None"
         Me.RadioButtonNone.UseVisualStyleBackColor = True
         '
         'RadioButtonEven
         '
-        Me.RadioButtonEven.AutoSize = True
         Me.RadioButtonEven.Location = New System.Drawing.Point(110, 18)
         Me.RadioButtonEven.Name = "RadioButtonEven"
+        Me.RadioButtonEven.Size = New System.Drawing.Size(64, 16)
         Me.RadioButtonEven.TabIndex = 12
         Me.RadioButtonEven.Text = "Even"
         Me.RadioButtonEven.UseVisualStyleBackColor = True
         '
         'RadioButtonOdd
         '
-        Me.RadioButtonOdd.AutoSize = True
         Me.RadioButtonOdd.Location = New System.Drawing.Point(210, 18)
         Me.RadioButtonOdd.Name = "RadioButtonOdd"
+        Me.RadioButtonOdd.Size = New System.Drawing.Size(64, 16)
         Me.RadioButtonOdd.TabIndex = 13
         Me.RadioButtonOdd.Text = "Odd"
         Me.RadioButtonOdd.UseVisualStyleBackColor = True
@@ -224,18 +224,18 @@ Partial Class Dialog1
         '
         'RadioButtonHi
         '
-        Me.RadioButtonHi.AutoSize = True
         Me.RadioButtonHi.Location = New System.Drawing.Point(10, 18)
         Me.RadioButtonHi.Name = "RadioButtonHi"
+        Me.RadioButtonHi.Size = New System.Drawing.Size(64, 16)
         Me.RadioButtonHi.TabIndex = 15
         Me.RadioButtonHi.Text = "Hi"
         Me.RadioButtonHi.UseVisualStyleBackColor = True
         '
         'RadioButtonLo
         '
-        Me.RadioButtonLo.AutoSize = True
         Me.RadioButtonLo.Location = New System.Drawing.Point(110, 18)
         Me.RadioButtonLo.Name = "RadioButtonLo"
+        Me.RadioButtonLo.Size = New System.Drawing.Size(64, 16)
         Me.RadioButtonLo.TabIndex = 16
         Me.RadioButtonLo.Text = "Lo"
         Me.RadioButtonLo.UseVisualStyleBackColor = True
@@ -253,27 +253,27 @@ Partial Class Dialog1
         '
         'CheckBoxSpace
         '
-        Me.CheckBoxSpace.AutoSize = True
         Me.CheckBoxSpace.Location = New System.Drawing.Point(10, 18)
         Me.CheckBoxSpace.Name = "CheckBoxSpace"
+        Me.CheckBoxSpace.Size = New System.Drawing.Size(300, 16)
         Me.CheckBoxSpace.TabIndex = 18
         Me.CheckBoxSpace.Text = "空白を<20>か<SP>で表示"
         Me.CheckBoxSpace.UseVisualStyleBackColor = True
         '
         'CheckBoxCode
         '
-        Me.CheckBoxCode.AutoSize = True
         Me.CheckBoxCode.Location = New System.Drawing.Point(10, 40)
         Me.CheckBoxCode.Name = "CheckBoxCode"
+        Me.CheckBoxCode.Size = New System.Drawing.Size(300, 16)
         Me.CheckBoxCode.TabIndex = 19
         Me.CheckBoxCode.Text = "制御ｺｰﾄﾞを数値表示"
         Me.CheckBoxCode.UseVisualStyleBackColor = True
         '
         'CheckBoxAllCode
         '
-        Me.CheckBoxAllCode.AutoSize = True
         Me.CheckBoxAllCode.Location = New System.Drawing.Point(10, 62)
         Me.CheckBoxAllCode.Name = "CheckBoxAllCode"
+        Me.CheckBoxAllCode.Size = New System.Drawing.Size(300, 16)
         Me.CheckBoxAllCode.TabIndex = 20
         Me.CheckBoxAllCode.Text = "すべてｷｬﾗｸﾀｺｰﾄﾞ表示"
         Me.CheckBoxAllCode.UseVisualStyleBackColor = True

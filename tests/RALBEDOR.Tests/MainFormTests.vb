@@ -1,6 +1,6 @@
 Imports RALBEDOR
 
-''' <summary>Start, save, erase, version and exit (jobs 1 and 9 to 12).</summary>
+''' <summary>Start, save, erase, version, exit and the jumps to the first and latest record (jobs 1 and 9 to 13).</summary>
 Public Class MainFormTests
     Inherits UiTest
 
@@ -80,5 +80,17 @@ Public Class MainFormTests
         Click(f.バージョンVToolStripMenuItem)
         Assert.Equal("バージョンV0.03 ", texts(0))
         Assert.Matches("^更新日時： \d{4}/\d\d/\d\d \d\d:\d\d$", texts(1))
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarJumpsToTheLatestAndTheFirstRecord()
+        Dim f As Form1 = Start()
+        For i As Integer = 1 To 20
+            Receive(f, "NW+" & i & "kg")
+        Next
+        Click(f.ToolStripButtonNew)
+        Assert.Equal(19, f.DataGridViewList.FirstDisplayedScrollingRowIndex)
+        Click(f.ToolStripButton1st)
+        Assert.Equal(0, f.DataGridViewList.FirstDisplayedScrollingRowIndex)
     End Sub
 End Class

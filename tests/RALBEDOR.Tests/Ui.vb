@@ -106,7 +106,7 @@ Public MustInherit Class UiTest
     ''' <summary>Clicks a menu item or toolbar button; a dialog it opens must have been answered.</summary>
     Protected Sub Click(ByVal item As ToolStripItem)
         item.PerformClick()
-        Pump(Function() True)
+        Pump(Function() False, 100)
     End Sub
 
     ''' <summary>Lets the window run until done, at most ms milliseconds.</summary>
