@@ -75,9 +75,7 @@ Public Class Dialog1
             Me.CheckBoxAllCode.Text = .key2str(.D1_ccode_disp)
             Me.LabelInterval.Text = .key2str(.D1_upd_interval)
 
-            If ports IsNot Nothing Then
-                Me.ComboBoxPort.Items.AddRange(ports)
-            End If
+            Me.ComboBoxPort.Items.AddRange(ports)
             Me.ComboBoxPort.Text = .PortName
             ' A rate from the settings file that is not in the list is added, so it stays
             ' selected.
