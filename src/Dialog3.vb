@@ -345,10 +345,10 @@ Public Class Dialog3
             Header = Me.DataGridViewOri.Item("Header", iCol).Value
             num = Me.DataGridViewOri.Item("num", iCol).Value
             Me.DataGridViewMst.Rows.Add() '追加先に1行追加
-            ColE = 0
+            ColE = Me.DataGridViewMst.RowCount - 1
 
-            ' When the selected list has no current cell, the row is written to row 0. Setting
-            ' CurrentCell below makes later iterations in the same click write to the last row.
+            ' The item is written to the row just added, the last one, with or without a current
+            ' cell in the selected list.
             If Not (Me.DataGridViewMst.CurrentCell Is Nothing) Then
                 ColE = Me.DataGridViewMst.RowCount - 1
             End If

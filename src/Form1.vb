@@ -533,13 +533,17 @@ Public Class Form1
                     ' serial number. A later frame with the same number overwrites it if
                     ' Timer1_Tick has not taken it yet. Timer1_Tick picks up only slots whose flag
                     ' is True, so frames with a checksum mismatch are shown here but never stored.
-                    strRcvAnalyze(RcvSerialNo) = strRcv & dat
-                    If RcvBcc = 0 Then
-                        fRcvAnalyze(RcvSerialNo) = True
-                    Else
-                        fRcvAnalyze(RcvSerialNo) = False
-                    End If
-                    strDispText = visibleCtrl(strRcvAnalyze(RcvSerialNo))
+                    ' This runs on the port's worker thread, so the slot is written under the lock
+                    ' that Timer1_Tick holds while it takes and clears the slots.
+                    SyncLock fRcvAnalyze
+                        strRcvAnalyze(RcvSerialNo) = strRcv & dat
+                        If RcvBcc = 0 Then
+                            fRcvAnalyze(RcvSerialNo) = True
+                        Else
+                            fRcvAnalyze(RcvSerialNo) = False
+                        End If
+                        strDispText = visibleCtrl(strRcvAnalyze(RcvSerialNo))
+                    End SyncLock
                     DispRcvStr(strDispText)
                     strRcv = ""
                     If RcvSerialNo = 0 Then
@@ -587,7 +591,13 @@ Public Class Form1
         ' the last item.
         strArg = Split(strArg, ETX)(0)
         RcvDataOne.RcvTime = DateTime.Now
-        RcvDataOne.RcvSid = RcvSid
+        ' The SID is read from this frame itself, the third character after SOH, because RcvSid
+        ' may already hold the SID of a newer frame. As in RcvLine, a non-digit counts as 0.
+        If IsNumeric(Mid(strArg, 3, 1)) Then
+            RcvDataOne.RcvSid = CInt(Mid(strArg, 3, 1))
+        Else
+            RcvDataOne.RcvSid = 0
+        End If
         RcvDataOne.RcvUnit = UnitGetStr(strArg)
         ' strItem is indexed by item position in paramData at receive time, and AddDataList and
         ' CsvOut read it by the same position. DisableFunction keeps the item master dialog
@@ -760,87 +770,91 @@ Public Class Form1
         If RcvBlankCnt > 0 Then
             RcvBlankCnt -= 1
         End If
-        ' R_SOH, R_SNO and R_BNO serve here only as the slot indexes 0, 1 and 2. Slot 0 is taken
-        ' on the next tick. Slots 2 and 1 wait until RcvBlankCnt reaches 0, meaning ten ticks with
-        ' no bytes, and slot 2 wins over slot 1.
-        If fRcvAnalyze(R_SOH) = True Then
-            idxSerial = R_SOH
-        Else
-            If RcvBlankCnt = 0 Then
-                If fRcvAnalyze(R_BNO) = True Then
-                    idxSerial = R_BNO
-                Else
-                    If fRcvAnalyze(R_SNO) = True Then
-                        idxSerial = R_SNO
+        ' The slots are read and cleared under the lock that RcvLine holds while it writes one
+        ' on the port's worker thread, so a frame that completes meanwhile waits for the next tick.
+        SyncLock fRcvAnalyze
+            ' R_SOH, R_SNO and R_BNO serve here only as the slot indexes 0, 1 and 2. Slot 0 is taken
+            ' on the next tick. Slots 2 and 1 wait until RcvBlankCnt reaches 0, meaning ten ticks with
+            ' no bytes, and slot 2 wins over slot 1.
+            If fRcvAnalyze(R_SOH) = True Then
+                idxSerial = R_SOH
+            Else
+                If RcvBlankCnt = 0 Then
+                    If fRcvAnalyze(R_BNO) = True Then
+                        idxSerial = R_BNO
+                    Else
+                        If fRcvAnalyze(R_SNO) = True Then
+                            idxSerial = R_SNO
+                        End If
                     End If
                 End If
             End If
-        End If
-        If idxSerial <> -1 Then
-            RcvAnalyze(strRcvAnalyze(idxSerial))
-            ' All three flags are cleared after one frame is taken. Any other slot that was ready
-            ' in the same tick is dropped, not kept for the next tick.
-            fRcvAnalyze(R_BNO) = False
-            fRcvAnalyze(R_SNO) = False
-            fRcvAnalyze(R_SOH) = False
-            ' RcvDataBuf has DATA_MAX + 1 elements, but at most DATA_MAX are filled; at the limit
-            ' the record is not stored.
-            If RcvDataBufCnt < DATA_MAX Then
-                RcvDataBuf(RcvDataBufCnt) = RcvDataOne
-                RcvDataBufCnt += 1
-                If RcvDataBufCnt > 1 Then
-                    ' New rows scroll into view only while the previous last row is visible. If
-                    ' the user has scrolled away, the view stays put and the jump-to-latest button
-                    ' is enabled.
-                    If (DataGridViewList.Item(0, RcvDataBufCnt - 2).Displayed = True) Then
-                        AddDataList(RcvDataOne, True)
-                        ToolStripButtonNew.Enabled = False
+            If idxSerial <> -1 Then
+                RcvAnalyze(strRcvAnalyze(idxSerial))
+                ' All three flags are cleared after one frame is taken. Any other slot that was ready
+                ' in the same tick is dropped, not kept for the next tick.
+                fRcvAnalyze(R_BNO) = False
+                fRcvAnalyze(R_SNO) = False
+                fRcvAnalyze(R_SOH) = False
+                ' RcvDataBuf has DATA_MAX + 1 elements, but at most DATA_MAX are filled; at the limit
+                ' the record is not stored.
+                If RcvDataBufCnt < DATA_MAX Then
+                    RcvDataBuf(RcvDataBufCnt) = RcvDataOne
+                    RcvDataBufCnt += 1
+                    If RcvDataBufCnt > 1 Then
+                        ' New rows scroll into view only while the previous last row is visible. If
+                        ' the user has scrolled away, the view stays put and the jump-to-latest button
+                        ' is enabled.
+                        If (DataGridViewList.Item(0, RcvDataBufCnt - 2).Displayed = True) Then
+                            AddDataList(RcvDataOne, True)
+                            ToolStripButtonNew.Enabled = False
+                        Else
+                            AddDataList(RcvDataOne, False)
+                            ToolStripButtonNew.Enabled = True
+                        End If
                     Else
                         AddDataList(RcvDataOne, False)
+                    End If
+                    TextBoxRcvCount.Text = RcvDataBufCnt.ToString
+                    ' The warning colour is set only when the count equals DATA_MAX90 exactly (19000
+                    ' of 20000). DispRcvCount restores the normal colour when the count returns to 0.
+                    If RcvDataBufCnt = DATA_MAX90 Then
+                        TextBoxRcvCount.BackColor = Color.MistyRose
+                    End If
+                    TextBoxRcvStr.Text = visibleCtrl(strRcvAnalyze(idxSerial))
+                    ' Reaching DATA_MAX stops reception, and DisableFunction keeps connect disabled
+                    ' until the data is erased.
+                    If RcvDataBufCnt < DATA_MAX Then
+                        MsgText.Clear()
+                    Else
+                        ComStop()
+                        TextBoxRcvCount.BackColor = Color.Pink
+                        System.Media.SystemSounds.Exclamation.Play()
+                        DataGridViewList.FirstDisplayedScrollingRowIndex = DataGridViewList.Rows.Count - 1
+                    End If
+                Else
+                    ' data memory-full
+                End If
+            Else
+                If RcvDataBufCnt > 1 Then
+                    If DataGridViewList.Item(0, 0).Displayed = True Then
+                        ToolStripButton1st.Enabled = False
+                    Else
+                        ToolStripButton1st.Enabled = True
+                    End If
+                    ' The view counts as being at the latest row when the row before the last is
+                    ' visible, the same test used when a row is added.
+                    If DataGridViewList.Item(0, RcvDataBufCnt - 2).Displayed = True Then
+                        ToolStripButtonNew.Enabled = False
+                    Else
                         ToolStripButtonNew.Enabled = True
                     End If
                 Else
-                    AddDataList(RcvDataOne, False)
-                End If
-                TextBoxRcvCount.Text = RcvDataBufCnt.ToString
-                ' The warning colour is set only when the count equals DATA_MAX90 exactly (19000
-                ' of 20000). DispRcvCount restores the normal colour when the count returns to 0.
-                If RcvDataBufCnt = DATA_MAX90 Then
-                    TextBoxRcvCount.BackColor = Color.MistyRose
-                End If
-                TextBoxRcvStr.Text = visibleCtrl(strRcvAnalyze(idxSerial))
-                ' Reaching DATA_MAX stops reception, and DisableFunction keeps connect disabled
-                ' until the data is erased.
-                If RcvDataBufCnt < DATA_MAX Then
-                    MsgText.Clear()
-                Else
-                    ComStop()
-                    TextBoxRcvCount.BackColor = Color.Pink
-                    System.Media.SystemSounds.Exclamation.Play()
-                    DataGridViewList.FirstDisplayedScrollingRowIndex = DataGridViewList.Rows.Count - 1
-                End If
-            Else
-                ' data memory-full
-            End If
-        Else
-            If RcvDataBufCnt > 1 Then
-                If DataGridViewList.Item(0, 0).Displayed = True Then
                     ToolStripButton1st.Enabled = False
-                Else
-                    ToolStripButton1st.Enabled = True
-                End If
-                ' The view counts as being at the latest row when the row before the last is
-                ' visible, the same test used when a row is added.
-                If DataGridViewList.Item(0, RcvDataBufCnt - 2).Displayed = True Then
                     ToolStripButtonNew.Enabled = False
-                Else
-                    ToolStripButtonNew.Enabled = True
                 End If
-            Else
-                ToolStripButton1st.Enabled = False
-                ToolStripButtonNew.Enabled = False
             End If
-        End If
+        End SyncLock
         ' ComStop only sets ComStopStep to 3; the port is closed here on the third tick after
         ' that. The RTS level ComStop set stays on the line until the close, and the status and
         ' menu state change only then.
@@ -1193,25 +1207,38 @@ Public Class Form1
                     strSrc &= .ItemName(idx) & ","
                 End If
             Next
-            sw.WriteLine(strSrc)
-            ' Data
-            CsvOutNum = RcvDataBufCnt
-            ' The field CsvOutCount itself is the loop counter, so after a full run it equals
-            ' RcvDataBufCnt; 120 records leave it at 120. Rows below it are drawn with
-            ' outCellStyle, and the exit and erase prompts count RcvDataBufCnt - CsvOutCount as
-            ' unsaved.
-            For CsvOutCount = 0 To RcvDataBufCnt - 1
-                strData = RcvDataBuf(CsvOutCount).RcvItem
-                strSrc = ""
-                For idx = 0 To .ItemCount - 1
-                    If .GetItemOut(idx) Then
-                        strSrc &= strData(idx) & ","
-                    End If
-                Next
+            ' A failed write, for example on a full disk, is shown, and no record counts as saved.
+            Try
                 sw.WriteLine(strSrc)
-            Next
-            sw.Close()
-            fs.Close()
+                ' Data
+                CsvOutNum = RcvDataBufCnt
+                ' The field CsvOutCount itself is the loop counter, so after a full run it equals
+                ' RcvDataBufCnt; 120 records leave it at 120. Rows below it are drawn with
+                ' outCellStyle, and the exit and erase prompts count RcvDataBufCnt - CsvOutCount as
+                ' unsaved.
+                For CsvOutCount = 0 To RcvDataBufCnt - 1
+                    strData = RcvDataBuf(CsvOutCount).RcvItem
+                    strSrc = ""
+                    For idx = 0 To .ItemCount - 1
+                        If .GetItemOut(idx) Then
+                            strSrc &= strData(idx) & ","
+                        End If
+                    Next
+                    sw.WriteLine(strSrc)
+                Next
+                sw.Close()
+                fs.Close()
+            Catch ex As Exception
+                ' Closing the file releases it even when the data left in its buffer can't be
+                ' written, which fails again here.
+                Try
+                    fs.Close()
+                Catch
+                End Try
+                CsvOutCount = 0
+                DispMessage(ex.Message)
+                Return False
+            End Try
             Return True
         End With
     End Function

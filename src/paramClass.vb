@@ -2055,7 +2055,9 @@ Public Class paramClass
         Next
 
         'コンフィグに残っている不要を削除
-        For i = 0 To aryItemHeader.Length - 1
+        ' Only the first valItemCount slots, the items kept, are scanned. ArrayRemove leaves the
+        ' last slot as it was, so an empty header there would be found again at every pass.
+        For i = 0 To Me.valItemCount - 1
             ' ArrayRemove shifts later entries left by one without shrinking the array, so a
             ' different entry now sits at index i; stepping i back makes the next pass check that
             ' slot again.

@@ -91,14 +91,16 @@ Public Class ItemSelectionTests
 
     <Fact>
     Public Sub AnUnknownHeaderLeavesTheOtherItemsWithTheirOwnFlags()
+        ' A full list of 32 items whose last header is unknown, too.
         IO.File.WriteAllText(ConfigPath, "<configuration><itemSettings>" &
             "<param header='dt' name='受信日' num='True' set='True' out='True'/>" &
             "<param header='ZZ' name='x' num='False' set='True' out='False'/>" &
-            "<param header='NW' name='正味量' num='True' set='False' out='True'/>" &
+            String.Concat(Enumerable.Repeat("<param header='NW' name='正味量' num='True' set='False' out='True'/>", 29)) &
+            "<param header='YY' name='y' num='False' set='True' out='False'/>" &
             "</itemSettings></configuration>")
         Dim f As Form1 = Start()
         Dim p As paramClass = DirectCast(Field(f, "paramData"), paramClass)
-        Assert.Equal(2, p.ItemCount)
+        Assert.Equal(30, p.ItemCount)
         Assert.Equal("NW", p.GetItemHeader(1))
         Assert.True(p.GetItemNum(1))
         Assert.False(p.GetItemSet(1))
