@@ -33,7 +33,7 @@ Public Class Dialog1
                 .StopBits = IO.Ports.StopBits.One
             End If
             .RtsActiveHi = Me.RadioButtonHi.Checked
-            .SpaseDisp = Me.CheckBoxSpace.Checked
+            .SpaceDisp = Me.CheckBoxSpace.Checked
             .CodeDisp = Me.CheckBoxCode.Checked
             .AllCodeDisp = Me.CheckBoxAllCode.Checked
             .Interval = CInt(Me.NumericUpDownInterval.Value)
@@ -92,7 +92,7 @@ Public Class Dialog1
             Me.RadioButton1bit.Checked = (.StopBits <> IO.Ports.StopBits.Two)
             Me.RadioButtonHi.Checked = .RtsActiveHi
             Me.RadioButtonLo.Checked = Not .RtsActiveHi
-            Me.CheckBoxSpace.Checked = .SpaseDisp
+            Me.CheckBoxSpace.Checked = .SpaceDisp
             Me.CheckBoxCode.Checked = .CodeDisp
             Me.CheckBoxAllCode.Checked = .AllCodeDisp
             Me.NumericUpDownInterval.Value = .Interval

@@ -718,7 +718,7 @@ Public Class Form1
     ''' <summary>
     ''' With AllCodeDisp, every character is shown as two hex digits, e.g. STX as "&lt;02&gt;".
     ''' Otherwise, control codes show as names from aryCtrlStr (hex when CodeDisp is set) and a
-    ''' space is marked only when SpaseDisp is set. Printable ASCII and half-width katakana pass
+    ''' space is marked only when SpaceDisp is set. Printable ASCII and half-width katakana pass
     ''' through; anything else is shown as hex.
     ''' </summary>
     Private Function visibleCtrl(ByVal strSrc As String) As String
@@ -741,7 +741,7 @@ Public Class Form1
                             ldat = ldat & "<" & aryCtrlStr(Asc(strTyp)) & ">"
                         End If
                     Case Is = " "
-                        If paramData.SpaseDisp Then
+                        If paramData.SpaceDisp Then
                             If paramData.CodeDisp Then
                                 ldat &= "<20>"
                             Else

@@ -20,7 +20,7 @@ Public Class paramClass
         iDtrEnable = 6
         iRtsEnable = 7
         iRtsActiveHi = 8
-        iSpaseDisp = 9
+        iSpaceDisp = 9
         iCodeDisp = 10
         iAllCodeDisp = 11
         iInterval = 12
@@ -1728,9 +1728,9 @@ Public Class paramClass
         End Set
     End Property
 
-    Public Property SpaseDisp() As Boolean
+    Public Property SpaceDisp() As Boolean
         Get
-            Select Case LCase(aryValueData(pIndex.iSpaseDisp))
+            Select Case LCase(aryValueData(pIndex.iSpaceDisp))
                 Case "false"
                     Return False
                 Case Else
@@ -1739,9 +1739,9 @@ Public Class paramClass
         End Get
         Set(ByVal value As Boolean)
             If value = False Then
-                aryValueData(pIndex.iSpaseDisp) = "False"
+                aryValueData(pIndex.iSpaceDisp) = "False"
             Else
-                aryValueData(pIndex.iSpaseDisp) = "True"
+                aryValueData(pIndex.iSpaceDisp) = "True"
             End If
         End Set
     End Property

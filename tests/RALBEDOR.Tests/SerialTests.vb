@@ -104,7 +104,7 @@ Public Class SerialTests
         Dim p As paramClass = DirectCast(Field(f, "paramData"), paramClass)
         Dim raw As String = Chr(2) & "A B" & Chr(3)
         Assert.Equal("<STX>A B<ETX>", Invoke(f, "visibleCtrl", raw))
-        p.SpaseDisp = True
+        p.SpaceDisp = True
         Assert.Equal("<STX>A<SP>B<ETX>", Invoke(f, "visibleCtrl", raw))
         p.CodeDisp = True
         Assert.Equal("<02>A<20>B<03>", Invoke(f, "visibleCtrl", raw))

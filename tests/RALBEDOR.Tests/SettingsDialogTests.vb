@@ -30,7 +30,7 @@ Public Class SettingsDialogTests
         Assert.Equal(IO.Ports.Parity.Even, p.Parity)
         Assert.Equal(IO.Ports.StopBits.Two, p.StopBits)
         Assert.True(p.RtsActiveHi)
-        Assert.True(p.SpaseDisp)
+        Assert.True(p.SpaceDisp)
         Assert.False(p.CodeDisp)
         Assert.Equal(300, p.Interval)
 
