@@ -437,7 +437,7 @@ Public Class Form1
             End If
         End If
         ' Parser state is reset so a half-received frame from the last session is not continued.
-        RcvMode = 0
+        RcvMode = R_SOH
         strDispText = ""
         InputBuf = ""
         strRcv = ""
@@ -484,10 +484,8 @@ Public Class Form1
         InputBuf = ""
         Try
             While SerialPort1.BytesToRead > 0
-                Dim recvStr As String
                 ' Each received byte becomes one character of InputBuf.
-                recvStr = Chr(CByte(SerialPort1.ReadByte))
-                InputBuf &= recvStr
+                InputBuf &= Chr(CByte(SerialPort1.ReadByte))
             End While
         Catch ex As Exception
         End Try

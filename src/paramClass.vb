@@ -2233,8 +2233,7 @@ Public Class paramClass
         ' Single quotes are doubled because the key is placed inside a quoted literal in a
         ' DataTable filter expression. If no row matches, indexing the empty result with (0)
         ' throws. That includes every call made before ReadParameter has filled the table.
-        Dim str As String = LangTable.Select("key='" & Replace(key, "'", "''") & "'")(0)("str").ToString
-        Return str
+        Return LangTable.Select("key='" & Replace(key, "'", "''") & "'")(0)("str").ToString
     End Function
 
     ''' <summary>
