@@ -209,7 +209,7 @@ Public Class Dialog3
             Me.DataGridViewMst.Rows.RemoveAt(index)
         Next
 
-        Dim ColI As Integer = 0
+        Dim RowI As Integer = 0
 
         ' Selected rows that are not next to each other are always reinserted as one contiguous
         ' block, in their original order.
@@ -218,7 +218,7 @@ Public Class Dialog3
                 ' Up: the block goes one above its first row. If the first selected row is already
                 ' row 0, it stays at 0.
                 If SavI(0) > 0 Then
-                    ColI = SavI(0) - 1
+                    RowI = SavI(0) - 1
                 End If
             Case 1      ''下移動:カーソル位置より１つ下に移動
                 ' Down: after removal, the last selected row's old index minus (count - 1) is
@@ -226,24 +226,24 @@ Public Class Dialog3
                 ' rows 2 and 3 selected out of 6 gives 3 - 1 = 2, then 3, which lands after old
                 ' row 4.
                 Dim index As Integer = SavI.Count - 1
-                ColI = SavI(index) - index
-                If ColI < Me.DataGridViewMst.RowCount Then
-                    ColI = ColI + 1
+                RowI = SavI(index) - index
+                If RowI < Me.DataGridViewMst.RowCount Then
+                    RowI = RowI + 1
                 End If
             Case 2      ''先頭へ移動:カーソル位置より先頭に移動
-                ColI = 0
+                RowI = 0
             Case 3      ''末尾へ移動:カーソル位置より末尾へ移動
                 ' Bottom: RowCount after removal equals the append position.
-                ColI = Me.DataGridViewMst.RowCount
+                RowI = Me.DataGridViewMst.RowCount
         End Select
         '移動先を保存
-        Dim ColE As Integer = ColI + SavI.Count - 1
+        Dim RowE As Integer = RowI + SavI.Count - 1
 
         '選択行のコピー先行を挿入してから値を設定する
         Dim ii As Integer = 0
         ' Only Header, Item and num are copied into the new rows. The "No" column is rebuilt for
         ' every row below.
-        For ix As Integer = ColI To ColE
+        For ix As Integer = RowI To RowE
             Me.DataGridViewMst.Rows.Insert(ix, New Object() {})
             Me.DataGridViewMst.Rows(ix).Cells.Item("Header").Value = SavIHead(ii)
             Me.DataGridViewMst.Rows(ix).Cells.Item("Item").Value = SavIName(ii)
@@ -260,7 +260,7 @@ Public Class Dialog3
         Me.DataGridViewMst.ClearSelection()
 
         ''移動した行を選択状態にする
-        For ix As Integer = ColI To ColE
+        For ix As Integer = RowI To RowE
             Me.DataGridViewMst.Rows(ix).Selected = True
         Next
 
@@ -269,9 +269,9 @@ Public Class Dialog3
         ' Modes 0 and 2 move upward, so the view scrolls to the first moved row. Modes 1 and 3
         ' move downward, so it scrolls to the last one.
         If mode Mod 2 = 0 Then
-            ix1 = ColI
+            ix1 = RowI
         Else
-            ix1 = ColE
+            ix1 = RowE
         End If
 
         If Me.DataGridViewMst.Item(0, ix1).Displayed = False Then
@@ -323,10 +323,10 @@ Public Class Dialog3
         Dim row As Object
         Dim Item As String          '項目
         Dim Header As String        '項目ヘッダ
-        Dim iCol As Integer         '行インデックス
+        Dim iRow As Integer         '行インデックス
         Dim num As Integer          '項目
         Dim ix As Integer           '行数
-        Dim ColE As Integer         '追加位置
+        Dim RowE As Integer         '追加位置
 
         If Me.DataGridViewOri.CurrentCell Is Nothing Then
             System.Media.SystemSounds.Exclamation.Play()
@@ -340,25 +340,25 @@ Public Class Dialog3
             If Not row.Selected Then
                 Continue For
             End If
-            iCol = row.Index
-            Item = Me.DataGridViewOri.Item("Item", iCol).Value
-            Header = Me.DataGridViewOri.Item("Header", iCol).Value
-            num = Me.DataGridViewOri.Item("num", iCol).Value
+            iRow = row.Index
+            Item = Me.DataGridViewOri.Item("Item", iRow).Value
+            Header = Me.DataGridViewOri.Item("Header", iRow).Value
+            num = Me.DataGridViewOri.Item("num", iRow).Value
             Me.DataGridViewMst.Rows.Add() '追加先に1行追加
-            ColE = Me.DataGridViewMst.RowCount - 1
+            RowE = Me.DataGridViewMst.RowCount - 1
 
             ' The item is written to the row just added, the last one, with or without a current
             ' cell in the selected list.
             If Not (Me.DataGridViewMst.CurrentCell Is Nothing) Then
-                ColE = Me.DataGridViewMst.RowCount - 1
+                RowE = Me.DataGridViewMst.RowCount - 1
             End If
             'numbering
-            Me.DataGridViewMst.Rows(ColE).Cells.Item("No").Value = ColE + 1
-            Me.DataGridViewMst.Rows(ColE).Cells.Item("Header").Value = Header
-            Me.DataGridViewMst.Rows(ColE).Cells.Item("Item").Value = Item
-            Me.DataGridViewMst.Rows(ColE).Cells.Item("num").Value = num
-            Me.DataGridViewMst.CurrentCell = Me.DataGridViewMst.Item("Item", ColE)
-            saveRowIndexAry.Add(iCol)
+            Me.DataGridViewMst.Rows(RowE).Cells.Item("No").Value = RowE + 1
+            Me.DataGridViewMst.Rows(RowE).Cells.Item("Header").Value = Header
+            Me.DataGridViewMst.Rows(RowE).Cells.Item("Item").Value = Item
+            Me.DataGridViewMst.Rows(RowE).Cells.Item("num").Value = num
+            Me.DataGridViewMst.CurrentCell = Me.DataGridViewMst.Item("Item", RowE)
+            saveRowIndexAry.Add(iRow)
         Next
 
         '行を削除する.インデックスの大きい方から
