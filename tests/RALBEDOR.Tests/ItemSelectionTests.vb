@@ -1,7 +1,7 @@
 Imports System.Xml
 Imports RALBEDOR
 
-''' <summary>Item selection (job 7) and how the settings file's items are read.</summary>
+''' <summary>Item selection and how the settings file's items are read.</summary>
 Public Class ItemSelectionTests
     Inherits UiTest
 

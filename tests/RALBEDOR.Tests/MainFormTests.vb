@@ -1,6 +1,6 @@
 Imports RALBEDOR
 
-''' <summary>Start, save, erase, version, exit and the jumps to the first and latest record (jobs 1 and 9 to 13).</summary>
+''' <summary>Start, save, erase, version, exit and the jumps to the first and latest record.</summary>
 Public Class MainFormTests
     Inherits UiTest
 

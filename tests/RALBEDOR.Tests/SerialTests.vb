@@ -2,7 +2,7 @@ Imports RALBEDOR
 
 ''' <summary>
 ''' Connect, receive and disconnect through the serial stand-in, with socat joining it to the scale
-''' stand-in (jobs 2, 3, 4 and 13), and the rules that reception rests on.
+''' stand-in, and the rules that reception rests on.
 ''' </summary>
 Public Class SerialTests
     Inherits UiTest

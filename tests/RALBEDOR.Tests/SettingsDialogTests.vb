@@ -1,6 +1,6 @@
 Imports RALBEDOR
 
-''' <summary>Communication settings, scale No and output selection (jobs 5, 6 and 8).</summary>
+''' <summary>Communication settings, scale No and output selection.</summary>
 Public Class SettingsDialogTests
     Inherits UiTest
 
