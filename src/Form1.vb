@@ -949,8 +949,7 @@ Public Class Form1
                 ' add Column master
                 .DataGridViewMst.Columns.Add(colHd)
                 ' Column original
-                Dim colOHd As New DataGridViewTextBoxColumn
-                colOHd = colHd.Clone
+                Dim colOHd As DataGridViewTextBoxColumn = colHd.Clone
                 .DataGridViewOri.Columns.Add(colOHd)
                 ' Item
                 Dim colItem As New DataGridViewTextBoxColumn
@@ -966,8 +965,7 @@ Public Class Form1
                 ' add Column master
                 .DataGridViewMst.Columns.Add(colItem)
                 ' Column original
-                Dim colOItem As New DataGridViewTextBoxColumn
-                colOItem = colItem.Clone
+                Dim colOItem As DataGridViewTextBoxColumn = colItem.Clone
                 .DataGridViewOri.Columns.Add(colOItem)
                 Dim colNum As New DataGridViewTextBoxColumn
                 With colNum
@@ -983,8 +981,7 @@ Public Class Form1
                 ' add Column master
                 .DataGridViewMst.Columns.Add(colNum)
                 ' Column original
-                Dim colONum As New DataGridViewTextBoxColumn
-                colONum = colNum.Clone
+                Dim colONum As DataGridViewTextBoxColumn = colNum.Clone
                 .DataGridViewOri.Columns.Add(colONum)
                 .workParam = paramData
                 Dim dlr As DialogResult = .ShowDialog
